@@ -1,0 +1,14 @@
+Public Class StartTests
+
+    <Fact>
+    Public Sub MainFormStartsIdleBehindTheLicenceCheck()
+        Dim form As PolyScheduler.frmSchedule = TestProgram.Forms.frmSchedule
+        form.Show()
+        Application.DoEvents()
+        Assert.Equal("Poly Scheduler", form.Text)
+        Assert.False(form.tmrSchedule.Enabled)
+        Assert.Empty(form.lstJobs.Items)
+        form.Close()
+    End Sub
+
+End Class
