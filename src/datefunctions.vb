@@ -13,7 +13,7 @@ Module datefunctions
         dtLast = System.DateTime.FromOADate(DateSerial(Year(DateAdd(DateInterval.Month, 1, nextrunDate)), Month(DateAdd(DateInterval.Month, 1, nextrunDate)), 1).ToOADate - 1)
         ' Moves dtstart forward by whole days so the result takes dtstart's time of day instead of
         ' midnight.
-        dtLast = DateAdd(DateInterval.Day, DateDiff(DateInterval.Day, dtstart, dtLast), dtstart)
+        dtLast = DateAdd(DateInterval.Day, DateDiff(DateInterval.Day, dtstart.Date, dtLast), dtstart)
 
         EndOfMonth = dtLast
 
@@ -26,7 +26,7 @@ Module datefunctions
         'Create last date of that month
         'Subtract a day to get last day of prev month
         dtLast = System.DateTime.FromOADate(DateSerial(Year(DateAdd(DateInterval.Month, 1, nextrunDate)), Month(DateAdd(DateInterval.Month, 1, nextrunDate)), 1).ToOADate - 1)
-        dtLast = DateAdd(DateInterval.Day, DateDiff(DateInterval.Day, dtstart, dtLast), dtstart)
+        dtLast = DateAdd(DateInterval.Day, DateDiff(DateInterval.Day, dtstart.Date, dtLast), dtstart)
         'Check for Weekend
         'If sunday then Shuffle back onto working day
         For intLp = 1 To 7
@@ -47,7 +47,7 @@ Module datefunctions
         'Create last date of that month
         'Subtract a day to get last day of prev month
         dtLast = System.DateTime.FromOADate(DateSerial(Year(DateAdd(DateInterval.Month, 1, nextrunDate)), Month(DateAdd(DateInterval.Month, 1, nextrunDate)), 1).ToOADate - 1)
-        dtLast = DateAdd(DateInterval.Day, DateDiff(DateInterval.Day, dtstart, dtLast), dtstart)
+        dtLast = DateAdd(DateInterval.Day, DateDiff(DateInterval.Day, dtstart.Date, dtLast), dtstart)
         'Shuffle back onto the last Friday
         For intLp = 1 To 7
             ' Weekday 6 is Friday, and seven tries always reach one within the same month; a

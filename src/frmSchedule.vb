@@ -144,7 +144,7 @@ Public Class frmSchedule
         iPos = 0
 
         If lstJobs.SelectedIndex >= 0 Then
-            iPos = InStr(lstJobs.SelectedItem.ToString, ">") - 1
+            iPos = InStr(lstJobs.SelectedItem.ToString, " >") - 1
             strFile = ScheduleFolder & "\" & lstJobs.SelectedItem.ToString.Substring(0, iPos)
 
             mySchedule.Clear() 'Clear the mytable dataset for the new schedule
@@ -254,7 +254,7 @@ Public Class frmSchedule
                 dtNextRun = UpdateNextRun(EndJobTime, mySchedule)
             End If
 
-            If dtNextRun = SaveLastRun Then
+            If dtNextRun = If(RepeatOnEndJob, SaveLastRun, EndJobTime) Then
                 'Job Isn't rescheduled so move file
                 myParent = System.IO.Path.GetPathRoot(myFile)
                 strFilePath = myFile
@@ -534,16 +534,13 @@ Public Class frmSchedule
     Private Function CustomDateCalcs(ByRef dtstart As Date, ByRef FunctionName As String) As Date
         Select Case FunctionName
             Case "EndOfMonth"
-                datefunctions.EndOfMonth(dtstart, dtstart)
-                Return dtstart
+                Return datefunctions.EndOfMonth(dtstart, dtstart)
 
             Case "LastWorkingDayOfMonth"
-                datefunctions.LastWorkingDayOfMonth(dtstart, dtstart)
-                Return dtstart
+                Return datefunctions.LastWorkingDayOfMonth(dtstart, dtstart)
 
             Case "LastFridayOfMonth"
-                datefunctions.LastFridayOfMonth(dtstart, dtstart)
-                Return dtstart
+                Return datefunctions.LastFridayOfMonth(dtstart, dtstart)
 
             Case ""
                 Return dtstart
@@ -588,6 +585,10 @@ Public Class frmSchedule
 
     Private Sub RunToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RunToolStripMenuItem.Click
         SetRunning()
+    End Sub
+
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+        Me.Close()
     End Sub
 
     Private Sub FileSystemWatcher1_Created(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs) Handles FileSystemWatcher1.Created
