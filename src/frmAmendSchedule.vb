@@ -9,8 +9,20 @@ Public Class frmAmendSchedule
             .Items.Add("LastFridayOfMonth")
         End With
         ' Start with one empty schedule row so the bound date, interval and task controls have a
-        ' current row to edit.
+        ' current row to edit. It is ended at once, as tasks can only be kept under a row that is in
+        ' its table.
         ScheduleBindingSource.AddNew()
+        ScheduleBindingSource.EndEdit()
+        ' Mono's Binding drops the formattingEnabled that the designer passes, and without it an
+        ' empty date fails the whole form's update instead of leaving its picker as it was.
+        For Each controlBinding As Binding In ScheduleBindingSource.CurrencyManager.Bindings
+            controlBinding.FormattingEnabled = True
+        Next
+        ' Mono drops the tasks' relation when the designer sets it before ScheduleBindingSource has
+        ' its source, and binds the grid to schedules; set it again and bind the grid anew.
+        TasksDataGridView.DataSource = Nothing
+        TasksBindingSource.DataMember = "Schedule_Tasks"
+        TasksDataGridView.DataSource = TasksBindingSource
     End Sub
 
 
@@ -84,6 +96,9 @@ Public Class frmAmendSchedule
         Catch ex As Exception
             MsgBox("Unable to read schedule file " & OpenFileDialog1.FileName.ToString & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Error reading schedule")
         End Try
+        ' Mono keeps the task grid on the cleared schedule's tasks when the new one takes the same
+        ' position; this moves it on to the tasks that were read.
+        ScheduleBindingSource.ResetBindings(False)
 
     End Sub
 
@@ -95,11 +110,17 @@ Public Class frmAmendSchedule
         Try
             ' Edits are committed grid first, then tasks, then schedule, so a cell still being
             ' typed in reaches its row before writing. Otherwise the last edit is lost from the
-            ' file.
+            ' file. Mono's EndEdit takes no values from the bound controls, so they are validated
+            ' first, which does.
+            Me.ValidateChildren()
             TasksDataGridView.EndEdit()
 
             TasksBindingSource.EndEdit()
             ScheduleBindingSource.EndEdit()
+            ' Mono's grid adds blank task rows when its new row is clicked; they are not written.
+            For Each row As DataRow In ScheduledTasks.Tasks.Select("Action IS NULL AND Exec IS NULL AND Switches IS NULL")
+                row.Delete()
+            Next
 
             Try
                 ' The True argument writes the related task rows along with the schedule rows.
@@ -131,6 +152,7 @@ Public Class frmAmendSchedule
         If StartNewSchedule() Then
             InitSchedule()
             ScheduleBindingSource.AddNew()
+            ScheduleBindingSource.EndEdit()
         End If
 
     End Sub

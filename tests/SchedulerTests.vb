@@ -4,6 +4,11 @@ Imports System.IO
 ''' The scheduler's jobs, on the main form set up as its Load does once the licence check passes.
 ''' </summary>
 Public Class SchedulerTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CloseForms()
+    End Sub
 
     <Fact>
     Public Sub SetUpRunsTheTimerWhenTheFoldersExist()
@@ -11,22 +16,21 @@ Public Class SchedulerTests
         Dim form As PolyScheduler.frmSchedule = StartScheduling()
         Assert.True(form.tmrSchedule.Enabled)
         Assert.Equal("Polychrome Scheduler - Running", form.Text)
-        form.Close()
     End Sub
 
     <Fact>
     Public Sub SetUpStopsOnAMissingFolderWithAMessageAndALogEntry()
         Dim form As PolyScheduler.frmSchedule = Forms.frmSchedule
+        form.Show()
         Dim log As String = PolyScheduler.My.MyProject.Application.Log.DefaultFileLogWriter.FullLogFileName
         For Each setting As String In {"ProcessedFolder", "ScheduleFolder"}
             PolyScheduler.My.MySettings.Default(setting) = Path.Combine(NewFolders(), "missing" & setting)
-            Dim answered As List(Of Form) = AnswerNextDialog(DialogResult.OK)
+            Dim answered As List(Of Form) = AnswerDialogs(DialogResult.OK)
             Assert.Equal(1, CallPrivate(form, "SetUpForScheduling"))
             Assert.Single(answered)
             PolyScheduler.My.MyProject.Application.Log.DefaultFileLogWriter.Flush()
             Assert.Contains("missing" & setting & " does not exist", File.ReadAllText(log))
         Next
-        form.Close()
     End Sub
 
     <Fact>
@@ -42,7 +46,6 @@ Public Class SchedulerTests
         Assert.Contains(due & " > Run Now", form.lstJobs.Items.Cast(Of String))
         Assert.Contains("later.XML > " & Format(CDate(later.ToString("s")), "General Date"), form.lstJobs.Items.Cast(Of String))
         Assert.True(File.Exists(Path.Combine(root, "Failed", "bad.XML")))
-        form.Close()
     End Sub
 
     <Fact>
@@ -57,7 +60,6 @@ Public Class SchedulerTests
             Threading.Thread.Sleep(50)
         Loop
         Assert.StartsWith("dropped.XML > ", form.lstJobs.Items(0).ToString)
-        form.Close()
     End Sub
 
     <Fact>
@@ -76,7 +78,6 @@ Public Class SchedulerTests
         Assert.Empty(Directory.GetFiles(Path.Combine(root, "Schedule")))
         Assert.StartsWith("due-", Path.GetFileName(Directory.GetFiles(Path.Combine(root, "Processed")).Single()))
         Assert.Empty(form.lstJobs.Items)
-        form.Close()
     End Sub
 
     <Fact>
@@ -87,7 +88,6 @@ Public Class SchedulerTests
         Tick(form)
         Assert.Empty(Directory.GetFiles(Path.Combine(root, "Schedule")))
         Assert.StartsWith("due-", Path.GetFileName(Directory.GetFiles(Path.Combine(root, "Failed")).Single()))
-        form.Close()
     End Sub
 
     <Fact>
@@ -109,7 +109,6 @@ Public Class SchedulerTests
         Assert.True(fixedRow.LastRun >= before.AddSeconds(-1))
         Dim onEndRow As PolyScheduler.ScheduledTasks.ScheduleRow = ReadSchedule(onEndFile).Schedule.Rows(0)
         Assert.InRange(onEndRow.NextRun, before.AddHours(1), Now.AddHours(1))
-        form.Close()
     End Sub
 
     <Fact>
@@ -134,7 +133,6 @@ Public Class SchedulerTests
         Assert.Equal(#5/30/2025 9:30:00 AM#, ReadSchedule(Path.Combine(folder, "LastWorkingDayOfMonth.XML")).Schedule.Rows(0)("NextRun"))
         ' July 2025 ends on a Thursday: its last Friday is the 25th.
         Assert.Equal(#7/25/2025 9:30:00 AM#, ReadSchedule(Path.Combine(folder, "LastFridayOfMonth.XML")).Schedule.Rows(0)("NextRun"))
-        form.Close()
     End Sub
 
     <Fact>
@@ -147,7 +145,6 @@ Public Class SchedulerTests
         form.RunNowToolStripMenuItem.PerformClick()
         Assert.True(File.Exists(marker))
         Assert.StartsWith("later-", Path.GetFileName(Directory.GetFiles(Path.Combine(root, "Processed")).Single()))
-        form.Close()
     End Sub
 
     <Fact>
@@ -160,7 +157,6 @@ Public Class SchedulerTests
         form.RunToolStripMenuItem.PerformClick()
         Assert.True(form.tmrSchedule.Enabled)
         Assert.Equal("Polychrome Scheduler - Running", form.Text)
-        form.Close()
     End Sub
 
     <Fact>
@@ -172,7 +168,6 @@ Public Class SchedulerTests
         Assert.False(form.Visible)
         CallPrivate(form, "NotifyIcon1_MouseDoubleClick", form.NotifyIcon1, doubleClick)
         Assert.True(form.Visible)
-        form.Close()
     End Sub
 
     <Fact>

@@ -8,7 +8,7 @@ Public Class StartTests
         Assert.Equal("Poly Scheduler", form.Text)
         Assert.False(form.tmrSchedule.Enabled)
         Assert.Empty(form.lstJobs.Items)
-        form.Close()
+        CloseForms()
     End Sub
 
 End Class

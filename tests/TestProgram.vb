@@ -83,21 +83,41 @@ Module TestProgram
     End Function
 
     ''' <summary>
-    ''' Answers the next modal dialog with result, as a person would; the list then holds it.
+    ''' Closes every form the test left open, so that the next one starts on new default instances.
     ''' </summary>
-    Public Function AnswerNextDialog(ByVal result As DialogResult) As List(Of Form)
+    Public Sub CloseForms()
+        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
+            form.Close()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next modal dialogs in turn with results, as a person would; the list then holds
+    ''' each dialog answered.
+    ''' </summary>
+    Public Function AnswerDialogs(ByVal ParamArray results() As DialogResult) As List(Of Form)
         Dim answered As New List(Of Form)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
+                                   Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal And Not answered.Contains(f))
                                    If dialog IsNot Nothing Then
-                                       timer.Stop()
                                        answered.Add(dialog)
-                                       dialog.DialogResult = result
+                                       dialog.DialogResult = results(answered.Count - 1)
+                                       If answered.Count = results.Length Then timer.Stop()
                                    End If
                                End Sub
         timer.Start()
         Return answered
     End Function
+
+    ''' <summary>
+    ''' Types a task into the grid's new row, as a person does.
+    ''' </summary>
+    Public Sub TypeTask(ByVal grid As DataGridView, ByVal action As String, ByVal exec As String, ByVal switches As String)
+        grid.CurrentCell = grid.Rows(grid.NewRowIndex).Cells(0)
+        grid.CurrentRow.Cells(0).Value = action
+        grid.CurrentRow.Cells(1).Value = exec
+        grid.CurrentRow.Cells(3).Value = switches
+    End Sub
 
 End Module
