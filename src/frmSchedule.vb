@@ -588,6 +588,8 @@ Public Class frmSchedule
     End Sub
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+        ' Under Mono the program does not end if its window closes while the tray menu is open.
+        ContextMenuStrip1.Close()
         Me.Close()
     End Sub
 

@@ -6,16 +6,10 @@ Imports System.IO
 ''' file dialog's FileOk handler is called with its file name set, in place of a person at it.
 ''' </summary>
 Public Class AmendScheduleTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseForms()
-    End Sub
+    Inherits FormTests
 
     Private Function OpenAmendSchedules() As PolyScheduler.frmAmendSchedule
-        Dim main As PolyScheduler.frmSchedule = Forms.frmSchedule
-        main.Show()
-        main.AddAScheduleToolStripMenuItem.PerformClick()
+        ClickTrayMenu(Function(main) main.AddAScheduleToolStripMenuItem)
         Return Forms.frmAmendSchedule
     End Function
 

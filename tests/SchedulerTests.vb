@@ -4,11 +4,7 @@ Imports System.IO
 ''' The scheduler's jobs, on the main form set up as its Load does once the licence check passes.
 ''' </summary>
 Public Class SchedulerTests
-    Implements IDisposable
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        CloseForms()
-    End Sub
+    Inherits FormTests
 
     <Fact>
     Public Sub SetUpRunsTheTimerWhenTheFoldersExist()

@@ -1,4 +1,5 @@
 Public Class StartTests
+    Inherits FormTests
 
     <Fact>
     Public Sub MainFormStartsIdleBehindTheLicenceCheck()
@@ -8,7 +9,6 @@ Public Class StartTests
         Assert.Equal("Poly Scheduler", form.Text)
         Assert.False(form.tmrSchedule.Enabled)
         Assert.Empty(form.lstJobs.Items)
-        CloseForms()
     End Sub
 
 End Class

@@ -83,15 +83,6 @@ Module TestProgram
     End Function
 
     ''' <summary>
-    ''' Closes every form the test left open, so that the next one starts on new default instances.
-    ''' </summary>
-    Public Sub CloseForms()
-        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
-            form.Close()
-        Next
-    End Sub
-
-    ''' <summary>
     ''' Answers the next modal dialogs in turn with results, as a person would; the list then holds
     ''' each dialog answered.
     ''' </summary>
@@ -121,3 +112,26 @@ Module TestProgram
     End Sub
 
 End Module
+
+''' <summary>
+''' Tests of the program's forms: every form a test leaves open is closed after it, so that the next
+''' test starts on new default instances.
+''' </summary>
+Public MustInherit Class FormTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
+            form.Close()
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Shows the main window and clicks an item of its tray menu.
+    ''' </summary>
+    Protected Sub ClickTrayMenu(ByVal item As Func(Of PolyScheduler.frmSchedule, ToolStripMenuItem))
+        Forms.frmSchedule.Show()
+        item(Forms.frmSchedule).PerformClick()
+    End Sub
+
+End Class

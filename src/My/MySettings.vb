@@ -5,8 +5,8 @@ Option Explicit On
 Namespace My
 
     ''' <summary>
-    ''' The program's user settings, with their defaults as in app.config. They are saved when the
-    ''' program shuts down while My.Application.SaveMySettingsOnExit is set.
+    ''' The program's user settings, with their defaults; app.config declares their section. They
+    ''' are saved when the program shuts down while My.Application.SaveMySettingsOnExit is set.
     ''' </summary>
     Partial Friend NotInheritable Class MySettings
         Inherits Global.System.Configuration.ApplicationSettingsBase
@@ -19,6 +19,17 @@ Namespace My
             If My.Application.SaveMySettingsOnExit Then
                 My.Settings.Save()
             End If
+        End Sub
+
+        ''' <summary>
+        ''' Mono writes a setting that is still at its default as empty; giving each setting its own
+        ''' value again has it written as it is.
+        ''' </summary>
+        Protected Overrides Sub OnSettingsSaving(ByVal sender As Object, ByVal e As Global.System.ComponentModel.CancelEventArgs)
+            For Each value As Global.System.Configuration.SettingsPropertyValue In PropertyValues
+                value.PropertyValue = value.PropertyValue
+            Next
+            MyBase.OnSettingsSaving(sender, e)
         End Sub
 
         Public Shared ReadOnly Property [Default]() As MySettings
