@@ -101,16 +101,6 @@ Module TestProgram
         Return answered
     End Function
 
-    ''' <summary>
-    ''' Types a task into the grid's new row, as a person does.
-    ''' </summary>
-    Public Sub TypeTask(ByVal grid As DataGridView, ByVal action As String, ByVal exec As String, ByVal switches As String)
-        grid.CurrentCell = grid.Rows(grid.NewRowIndex).Cells(0)
-        grid.CurrentRow.Cells(0).Value = action
-        grid.CurrentRow.Cells(1).Value = exec
-        grid.CurrentRow.Cells(3).Value = switches
-    End Sub
-
 End Module
 
 ''' <summary>
