@@ -51,10 +51,6 @@ Public Class ScheduledTasks
         Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
             Return New ScheduleRow(builder)
         End Function
-
-        Protected Overrides Function GetRowType() As Type
-            Return GetType(ScheduleRow)
-        End Function
     End Class
 
     Public Class TasksDataTable
@@ -70,10 +66,6 @@ Public Class ScheduledTasks
 
         Protected Overrides Function NewRowFromBuilder(ByVal builder As DataRowBuilder) As DataRow
             Return New TasksRow(builder)
-        End Function
-
-        Protected Overrides Function GetRowType() As Type
-            Return GetType(TasksRow)
         End Function
     End Class
 
