@@ -588,8 +588,10 @@ Public Class frmSchedule
     End Sub
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
-        ' Under Mono the program does not end if its window closes while the tray menu is open.
+        ' Under Mono the program does not end cleanly if its window closes while the tray menu is
+        ' open or the tray icon is still shown.
         ContextMenuStrip1.Close()
+        NotifyIcon1.Visible = False
         Me.Close()
     End Sub
 

@@ -171,6 +171,7 @@ Public Class SchedulerTests
         NewFolders()
         Dim form As PolyScheduler.frmSchedule = StartScheduling()
         form.ExitToolStripMenuItem.PerformClick()
+        Assert.False(form.NotifyIcon1.Visible)
         Assert.True(form.IsDisposed)
     End Sub
 
