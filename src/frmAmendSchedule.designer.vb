@@ -281,7 +281,7 @@ Partial Class frmAmendSchedule
         '
         'LastRunDateTimePicker
         '
-        Me.LastRunDateTimePicker.CustomFormat = "ddd d/MM/yyyy h:m:s"
+        Me.LastRunDateTimePicker.CustomFormat = "ddd d/MM/yyyy H:m:s"
         Me.LastRunDateTimePicker.DataBindings.Add(New System.Windows.Forms.Binding("Value", Me.ScheduleBindingSource, "LastRun", True))
         Me.LastRunDateTimePicker.Enabled = False
         Me.LastRunDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
@@ -293,7 +293,7 @@ Partial Class frmAmendSchedule
         '
         'NextRunDateTimePicker
         '
-        Me.NextRunDateTimePicker.CustomFormat = "ddd d/MM/yyyy h:m:s"
+        Me.NextRunDateTimePicker.CustomFormat = "ddd d/MM/yyyy H:m:s"
         Me.NextRunDateTimePicker.DataBindings.Add(New System.Windows.Forms.Binding("Value", Me.ScheduleBindingSource, "NextRun", True))
         Me.NextRunDateTimePicker.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.NextRunDateTimePicker.Location = New System.Drawing.Point(114, 45)

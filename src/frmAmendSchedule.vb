@@ -10,9 +10,10 @@ Public Class frmAmendSchedule
         End With
         ' Start with one empty schedule row so the bound date, interval and task controls have a
         ' current row to edit. It is ended at once, as tasks can only be kept under a row that is in
-        ' its table.
+        ' its table, and accepted, so that it is no change to ask about.
         ScheduleBindingSource.AddNew()
         ScheduleBindingSource.EndEdit()
+        ScheduledTasks.AcceptChanges()
         ' Mono's Binding drops the formattingEnabled that the designer passes, and without it an
         ' empty date fails the whole form's update instead of leaving its picker as it was.
         For Each controlBinding As Binding In ScheduleBindingSource.CurrencyManager.Bindings
@@ -72,7 +73,9 @@ Public Class frmAmendSchedule
     End Sub
 
     Private Sub OpenFileDialogEXEC_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles OpenFileDialogEXEC.FileOk
-        TasksDataGridView.CurrentRow.Cells("DataGridViewTextBoxColumn2").Value = OpenFileDialogEXEC.FileName
+        ' A SCRIPT task is run from the Script folder, so it keeps only the script's name.
+        Dim action As String = Convert.ToString(TasksDataGridView.CurrentRow.Cells("DataGridViewTextBoxColumn1").Value)
+        TasksDataGridView.CurrentRow.Cells("DataGridViewTextBoxColumn2").Value = If(action = "SCRIPT", IO.Path.GetFileName(OpenFileDialogEXEC.FileName), OpenFileDialogEXEC.FileName)
 
     End Sub
 
@@ -111,7 +114,11 @@ Public Class frmAmendSchedule
             ' Edits are committed grid first, then tasks, then schedule, so a cell still being
             ' typed in reaches its row before writing. Otherwise the last edit is lost from the
             ' file. Mono's EndEdit takes no values from the bound controls, so they are validated
-            ' first, which does.
+            ' first, which does. Mono's interval boxes take typed text into their Value only on
+            ' Enter or an arrow, so each takes the number it shows here.
+            For Each box As NumericUpDown In GroupBox2.Controls.OfType(Of NumericUpDown)()
+                box.Value = Val(box.Text)
+            Next
             Me.ValidateChildren()
             TasksDataGridView.EndEdit()
 
@@ -153,6 +160,7 @@ Public Class frmAmendSchedule
             InitSchedule()
             ScheduleBindingSource.AddNew()
             ScheduleBindingSource.EndEdit()
+            ScheduledTasks.AcceptChanges()
         End If
 
     End Sub

@@ -58,7 +58,21 @@ Public Class AmendScheduleTests
     End Sub
 
     <Fact>
-    Public Sub LoadAsksFirstThenShowsTheChosenFile()
+    Public Sub NewAndLoadAskNothingOfAnUntouchedForm()
+        NewFolders()
+        Dim form As PolyScheduler.frmAmendSchedule = OpenAmendSchedules()
+        Dim answered As List(Of Form) = AnswerDialogs(DialogResult.Cancel, DialogResult.Cancel)
+        form.NewScheduleButton.PerformClick()
+        form.LoadSchedule.PerformClick()
+        ' Only Load's file dialog came up; once a file is loaded, New asks.
+        Assert.Single(answered)
+        ChooseFile(form, "OpenFileDialog1", SaveSchedule(NewSchedule(Now), "one.XML"))
+        form.NewScheduleButton.PerformClick()
+        Assert.Equal(2, answered.Count)
+    End Sub
+
+    <Fact>
+    Public Sub LoadOpensTheScheduleFolderAndShowsTheChosenFile()
         NewFolders()
         Dim schedule As PolyScheduler.ScheduledTasks = NewSchedule(#6/1/2026 7:45:00 AM#, {"EXEC", "/bin/true", "-x"}, {"SCRIPT", "job.vbs", ""})
         With schedule.Schedule.Rows(0)
@@ -69,9 +83,9 @@ Public Class AmendScheduleTests
         End With
         Dim file As String = SaveSchedule(schedule, "weekly.XML")
         Dim form As PolyScheduler.frmAmendSchedule = OpenAmendSchedules()
-        Dim answered As List(Of Form) = AnswerDialogs(DialogResult.OK, DialogResult.Cancel)
+        Dim answered As List(Of Form) = AnswerDialogs(DialogResult.Cancel)
         form.LoadSchedule.PerformClick()
-        Assert.Equal(2, answered.Count)
+        Assert.Single(answered)
         Assert.Equal(PolyScheduler.My.MySettings.Default.ScheduleFolder, form.OpenFileDialog1.InitialDirectory)
         Assert.Equal("Schedule XML Files|*.XML", form.OpenFileDialog1.Filter)
         ChooseFile(form, "OpenFileDialog1", file)
@@ -113,6 +127,42 @@ Public Class AmendScheduleTests
         Next
         ChooseFile(form, "OpenFileDialogEXEC", Path.Combine(root, "job.lnk"))
         Assert.Equal(Path.Combine(root, "job.lnk"), form.ScheduledTasks.Tasks.Rows(2)("Exec"))
+    End Sub
+
+    <Fact>
+    Public Sub DatePickersShowTheHourOfTheDay()
+        Dim form As PolyScheduler.frmAmendSchedule = OpenAmendSchedules()
+        For Each picker As DateTimePicker In {form.NextRunDateTimePicker, form.LastRunDateTimePicker}
+            picker.Value = #1/5/2026 9:30:00 PM#
+            Assert.EndsWith(" 21:30:0", picker.Text)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SaveWritesTheIntervalsAsTyped()
+        Dim root As String = NewFolders()
+        Dim form As PolyScheduler.frmAmendSchedule = OpenAmendSchedules()
+        form.NumericUpDown4.Controls.OfType(Of TextBox).Single().Text = "1"
+        form.NumericUpDown8.Controls.OfType(Of TextBox).Single().Text = "2"
+        Dim file As String = Path.Combine(root, "Schedule", "typed.XML")
+        ChooseFile(form, "SaveFileDialog1", file)
+        Dim row As DataRow = ReadSchedule(file).Schedule.Rows(0)
+        Assert.Equal({1, 2}, {CInt(row("IntervalDays")), CInt(row("IntervalHours"))})
+    End Sub
+
+    <Fact>
+    Public Sub ScriptPickedWithTheBrowseButtonRunsFromTheScriptFolder()
+        Dim root As String = NewFolders()
+        Dim script As String = Path.Combine(root, "Scripts", "job.vbs")
+        IO.File.WriteAllText(script, "")
+        Dim form As PolyScheduler.frmAmendSchedule = OpenAmendSchedules()
+        Dim file As String = SaveSchedule(NewSchedule(Now, {"SCRIPT", "", "-x"}), "pick.XML")
+        ChooseFile(form, "OpenFileDialog1", file)
+        ClickBrowseButton(form.TasksDataGridView, 0)
+        ChooseFile(form, "OpenFileDialogEXEC", script)
+        ChooseFile(form, "SaveFileDialog1", file)
+        Tick(StartScheduling())
+        Assert.Equal({"wscript.exe " & Path.Combine(root, "Scripts") & "\job.vbs -x"}, IO.File.ReadAllLines(Path.Combine(root, "polyscheduler-stubs.log")))
     End Sub
 
     <Fact>
