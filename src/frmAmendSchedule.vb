@@ -132,6 +132,7 @@ Public Class frmAmendSchedule
             Try
                 ' The True argument writes the related task rows along with the schedule rows.
                 ScheduledTasks.Schedule.WriteXml(SaveFileDialog1.FileName(), True)
+                ScheduledTasks.AcceptChanges()
             Catch ex As IO.IOException
                 MsgBox("Unable to write schedule file" & ex.Message, MsgBoxStyle.Exclamation, "Error saving Schedule")
             End Try

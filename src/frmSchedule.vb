@@ -101,7 +101,7 @@ Public Class frmSchedule
                 mySchedule.Schedule.ReadXml(myFile)
             Catch myex As Exception
                 My.Application.Log.WriteEntry("Unable to read XML file " & vbCrLf & myex.Message.ToString)
-                Exit Sub
+                Continue For
             End Try
 
             'Get next run time
@@ -145,7 +145,7 @@ Public Class frmSchedule
 
         If lstJobs.SelectedIndex >= 0 Then
             iPos = InStr(lstJobs.SelectedItem.ToString, " >") - 1
-            strFile = ScheduleFolder & "\" & lstJobs.SelectedItem.ToString.Substring(0, iPos)
+            strFile = ScheduleFolder & "\" & My.Computer.FileSystem.GetName(lstJobs.SelectedItem.ToString.Substring(0, iPos))
 
             mySchedule.Clear() 'Clear the mytable dataset for the new schedule
 
@@ -154,7 +154,7 @@ Public Class frmSchedule
             Catch myex As Exception
                 Debug.Print(myex.Message)
                 My.Application.Log.WriteEntry("Unable to read schedule file " & strFile.ToString & vbCrLf & myex.Message.ToString)
-                tmrSchedule.Enabled = True
+                tmrSchedule.Enabled = (myState = "Running")
                 Exit Sub
             End Try
 
@@ -164,8 +164,8 @@ Public Class frmSchedule
         End If
 
 
-        'Start the scheduler
-        tmrSchedule.Enabled = True
+        'Start the scheduler again, unless it is paused
+        tmrSchedule.Enabled = (myState = "Running")
     End Sub
 
 
@@ -189,7 +189,7 @@ Public Class frmSchedule
             Catch myex As Exception
                 Debug.Print(myex.Message)
                 My.Application.Log.WriteEntry("Unable to read schedule file " & myFile.ToString & vbCrLf & myex.Message.ToString)
-                Exit Sub
+                Continue For
             End Try
 
 
@@ -261,7 +261,7 @@ Public Class frmSchedule
                 'Move the file to the processed folder
                 Try
 
-                    System.IO.File.Move(strFilePath, ProcessedFolder & "\" & System.IO.Path.GetFileNameWithoutExtension(strFilePath) & "-" & Format(Now, "yyyy-MM-dd-hms") & System.IO.Path.GetExtension(strFilePath))
+                    System.IO.File.Move(strFilePath, ProcessedFolder & "\" & System.IO.Path.GetFileNameWithoutExtension(strFilePath) & "-" & Format(Now, "yyyy-MM-dd-HHmmss") & System.IO.Path.GetExtension(strFilePath))
                 Catch myex As Exception
                     My.Application.Log.WriteEntry("Unable to move processed file " & strFilePath & vbCrLf & myex.Message)
 
@@ -290,7 +290,7 @@ Public Class frmSchedule
             strFilePath = myFile
             'Move the file to the failed folder
             Try
-                System.IO.File.Move(strFilePath, My.Settings.FailedFolder & "\" & System.IO.Path.GetFileNameWithoutExtension(strFilePath) & "-" & Format(Now, "yyyy-MM-dd-hms") & System.IO.Path.GetExtension(strFilePath))
+                System.IO.File.Move(strFilePath, My.Settings.FailedFolder & "\" & System.IO.Path.GetFileNameWithoutExtension(strFilePath) & "-" & Format(Now, "yyyy-MM-dd-HHmmss") & System.IO.Path.GetExtension(strFilePath))
             Catch myex As Exception
                 My.Application.Log.WriteEntry("Unable to move failed schedule " & strFilePath & vbCrLf & myex.Message)
             End Try
@@ -432,9 +432,10 @@ Public Class frmSchedule
 
                     If System.IO.File.Exists(strScriptFolder & "\" & myexec) = True Then
                         Try
-                            Shell("wscript.exe " & strScriptFolder & "\" & myexec & " " & myswitches, vbNormalFocus, True)
+                            Shell("wscript.exe """ & strScriptFolder & "\" & myexec & """ " & myswitches, vbNormalFocus, True)
                         Catch myex As Exception
                             My.Application.Log.WriteEntry("Unable to run script " & myexec & vbCrLf & myex.Message)
+                            Return False
                         End Try
                     Else
                         My.Application.Log.WriteEntry("Script File could not be found " & myexec)
@@ -452,6 +453,7 @@ Public Class frmSchedule
                             Shell(myexec & " " & myswitches, vbNormalFocus, True)
                         Catch myex As Exception
                             My.Application.Log.WriteEntry("Unable to call scheduled execuble " & myexec & vbCrLf & "Switches " & myswitches & vbCrLf & myex.Message)
+                            Return False
                         End Try
 
                     Else
@@ -463,9 +465,10 @@ Public Class frmSchedule
                     If LogActions Then My.Application.Log.WriteEntry("Calling Shortcut " & myexec)
                     If System.IO.File.Exists(myexec) = True Then
                         Try
-                            Shell("cmd /k " & myexec, AppWinStyle.Hide, True)
+                            Shell("cmd /c " & myexec, AppWinStyle.Hide, True)
                         Catch myex As Exception
                             My.Application.Log.WriteEntry("Unable to call shortcut " & myexec & vbCrLf & myex.Message)
+                            Return False
                         End Try
 
                     Else
@@ -547,6 +550,7 @@ Public Class frmSchedule
 
             Case Else
                 If FunctionName <> "" Then My.Application.Log.WriteEntry("Custom Interval of " & FunctionName & " is not supported")
+                Return dtstart
         End Select
 
     End Function

@@ -193,7 +193,7 @@ Public Class AmendScheduleTests
         Dim file As String = Path.Combine(root, "Schedule", "made.XML")
         ChooseFile(form, "SaveFileDialog1", file)
 
-        AnswerDialogs(DialogResult.OK, DialogResult.Cancel)
+        AnswerDialogs(DialogResult.Cancel)
         form.LoadSchedule.PerformClick()
         ChooseFile(form, "OpenFileDialog1", file)
         Assert.Equal(#1/5/2026 6:30:00 AM#, form.NextRunDateTimePicker.Value)

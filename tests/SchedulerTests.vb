@@ -63,17 +63,35 @@ Public Class SchedulerTests
         Dim root As String = NewFolders()
         Dim marker As String = Path.Combine(root, "ran")
         Dim shortcut As String = Path.Combine(root, "job.lnk")
-        File.WriteAllText(Path.Combine(root, "Scripts", "job.vbs"), "")
+        ' The script folder's name has a space.
+        Dim folder As String = Directory.CreateDirectory(Path.Combine(root, "My Scripts")).FullName
+        PolyScheduler.My.MySettings.Default.ScriptFolder = folder
+        File.WriteAllText(Path.Combine(folder, "job.vbs"), "")
         File.WriteAllText(shortcut, "")
         SaveSchedule(NewSchedule(Now.AddMinutes(-1), {"EXEC", "/bin/touch", marker}, {"SCRIPT", "job.vbs", "now"}, {"SHORTCUT", shortcut, ""}), "due.XML")
         Dim form As PolyScheduler.frmSchedule = StartScheduling()
         Tick(form)
         Assert.True(File.Exists(marker))
         Dim started As String() = File.ReadAllLines(Path.Combine(root, "polyscheduler-stubs.log"))
-        Assert.Equal({"wscript.exe " & Path.Combine(root, "Scripts") & "\job.vbs now", "cmd /k " & shortcut}, started)
+        Assert.Equal({"wscript.exe " & folder & "\job.vbs now", "cmd /c " & shortcut}, started)
         Assert.Empty(Directory.GetFiles(Path.Combine(root, "Schedule")))
         Assert.StartsWith("due-", Path.GetFileName(Directory.GetFiles(Path.Combine(root, "Processed")).Single()))
         Assert.Empty(form.lstJobs.Items)
+    End Sub
+
+    <Fact>
+    Public Sub UnreadableScheduleFileLeavesTheOthersToRun()
+        Dim root As String = NewFolders()
+        Dim marker As String = Path.Combine(root, "ran")
+        For Each name As String In {"a.XML", "b.XML"}
+            File.WriteAllText(Path.Combine(root, "Schedule", name), "")
+        Next
+        ' The file that the folder lists first stays unreadable.
+        Dim second As String = Path.GetFileName(Directory.GetFiles(Path.Combine(root, "Schedule"))(1))
+        SaveSchedule(NewSchedule(Now.AddMinutes(-1), {"EXEC", "/bin/touch", marker}), second)
+        Dim form As PolyScheduler.frmSchedule = StartScheduling()
+        Tick(form)
+        Assert.True(File.Exists(marker))
     End Sub
 
     <Fact>
@@ -113,7 +131,8 @@ Public Class SchedulerTests
         Dim files As New Dictionary(Of String, Date) From {
             {"EndOfMonth", #1/10/2024 9:30:00 AM#},
             {"LastWorkingDayOfMonth", #4/10/2025 9:30:00 AM#},
-            {"LastFridayOfMonth", #6/10/2025 9:30:00 AM#}}
+            {"LastFridayOfMonth", #6/10/2025 9:30:00 AM#},
+            {"EveryOtherMonth", #8/10/2025 9:30:00 AM#}}
         For Each entry As KeyValuePair(Of String, Date) In files
             Dim schedule As PolyScheduler.ScheduledTasks = NewSchedule(entry.Value)
             schedule.Schedule.Rows(0)("IntervalMonths") = 1
@@ -129,6 +148,8 @@ Public Class SchedulerTests
         Assert.Equal(#5/30/2025 9:30:00 AM#, ReadSchedule(Path.Combine(folder, "LastWorkingDayOfMonth.XML")).Schedule.Rows(0)("NextRun"))
         ' July 2025 ends on a Thursday: its last Friday is the 25th.
         Assert.Equal(#7/25/2025 9:30:00 AM#, ReadSchedule(Path.Combine(folder, "LastFridayOfMonth.XML")).Schedule.Rows(0)("NextRun"))
+        ' A function that isn't supported leaves the date that the intervals give.
+        Assert.Equal(#9/10/2025 9:30:00 AM#, ReadSchedule(Path.Combine(folder, "EveryOtherMonth.XML")).Schedule.Rows(0)("NextRun"))
     End Sub
 
     <Fact>
@@ -146,10 +167,15 @@ Public Class SchedulerTests
     <Fact>
     Public Sub PauseAndRunStopAndRestartTheTimer()
         NewFolders()
+        SaveSchedule(NewSchedule(Now.AddDays(1)), "later.XML")
         Dim form As PolyScheduler.frmSchedule = StartScheduling()
         form.PauseToolStripMenuItem.PerformClick()
         Assert.False(form.tmrSchedule.Enabled)
         Assert.Equal("Polychrome Scheduler - Paused", form.Text)
+        ' Run Now leaves the scheduler paused.
+        form.lstJobs.SelectedIndex = 0
+        form.RunNowToolStripMenuItem.PerformClick()
+        Assert.False(form.tmrSchedule.Enabled)
         form.RunToolStripMenuItem.PerformClick()
         Assert.True(form.tmrSchedule.Enabled)
         Assert.Equal("Polychrome Scheduler - Running", form.Text)
