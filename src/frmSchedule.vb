@@ -164,7 +164,7 @@ Public Class frmSchedule
         End If
 
 
-        'Start the scheduler again, unless it is paused
+        'Start the scheduler again if it was running
         tmrSchedule.Enabled = (myState = "Running")
     End Sub
 
