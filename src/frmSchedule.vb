@@ -16,7 +16,7 @@ Public Class frmSchedule
     Private Const ScheduleStateOK As Integer = 0
     Private Const ScheduleStateFAIL As Integer = 1
 
-    Private Sub frmATSchedule_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSchedule_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim nReturn As Integer = 0
         Dim v_Activate As New polyActivation
         Select Case v_Activate.LicenceIsValid()

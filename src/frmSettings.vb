@@ -3,7 +3,7 @@
 ''' </summary>
 Public Class frmSettings
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonChooseProcessedFolder.Click
+    Private Sub ButtonChooseProcessedFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonChooseProcessedFolder.Click
         With FolderBrowserDialog1
             ' The dialog is shared by all five buttons, so when this text is not an existing
             ' folder it opens at whatever path was last set or chosen.
