@@ -89,7 +89,6 @@ Public Class frmSchedule
         Dim mySchedule As New ScheduledTasks
         Dim strFiles() As String
         Dim myFile As String
-        Dim strJobName As String
         Dim ActionDate As Date
         strFiles = System.IO.Directory.GetFiles(ScheduleFolder, "*.XML")
 
@@ -173,7 +172,6 @@ Public Class frmSchedule
         Dim thisSchedule As New ScheduledTasks
         Dim strFiles() As String
         Dim myFile As String
-        Dim strJobName As String
         Dim ActionDate As Date
         'Stop the scheduler
         tmrSchedule.Enabled = False
@@ -214,10 +212,8 @@ Public Class frmSchedule
 
     Private Sub ProcessJob(ByVal mySchedule As ScheduledTasks, ByVal myFile As String)
         Dim EndJobTime As Date
-        Dim myParent, strName As String
         Dim SaveLastRun As Date
         Dim RepeatOnEndJob As Boolean = False
-        Dim strFilePath As String
 
         'Stop the scheduler
         tmrSchedule.Enabled = False
@@ -256,19 +252,17 @@ Public Class frmSchedule
 
             If dtNextRun = If(RepeatOnEndJob, SaveLastRun, EndJobTime) Then
                 'Job Isn't rescheduled so move file
-                myParent = System.IO.Path.GetPathRoot(myFile)
-                strFilePath = myFile
                 'Move the file to the processed folder
                 Try
 
-                    System.IO.File.Move(strFilePath, ProcessedFolder & "\" & System.IO.Path.GetFileNameWithoutExtension(strFilePath) & "-" & Format(Now, "yyyy-MM-dd-HHmmss") & System.IO.Path.GetExtension(strFilePath))
+                    System.IO.File.Move(myFile, ProcessedFolder & "\" & System.IO.Path.GetFileNameWithoutExtension(myFile) & "-" & Format(Now, "yyyy-MM-dd-HHmmss") & System.IO.Path.GetExtension(myFile))
                 Catch myex As Exception
-                    My.Application.Log.WriteEntry("Unable to move processed file " & strFilePath & vbCrLf & myex.Message)
+                    My.Application.Log.WriteEntry("Unable to move processed file " & myFile & vbCrLf & myex.Message)
 
                 End Try
 
                 'Remove the processed line from the listbox
-                Dim index As Short = GetListIndexFromName(strFilePath)
+                Dim index As Short = GetListIndexFromName(myFile)
                 If index >= 0 Then lstJobs.Items.RemoveAt(index)
 
             Else
@@ -286,13 +280,11 @@ Public Class frmSchedule
             End If
         Else
             'The job failed, move the schedule to failed folder
-            myParent = System.IO.Path.GetPathRoot(myFile)
-            strFilePath = myFile
             'Move the file to the failed folder
             Try
-                System.IO.File.Move(strFilePath, My.Settings.FailedFolder & "\" & System.IO.Path.GetFileNameWithoutExtension(strFilePath) & "-" & Format(Now, "yyyy-MM-dd-HHmmss") & System.IO.Path.GetExtension(strFilePath))
+                System.IO.File.Move(myFile, My.Settings.FailedFolder & "\" & System.IO.Path.GetFileNameWithoutExtension(myFile) & "-" & Format(Now, "yyyy-MM-dd-HHmmss") & System.IO.Path.GetExtension(myFile))
             Catch myex As Exception
-                My.Application.Log.WriteEntry("Unable to move failed schedule " & strFilePath & vbCrLf & myex.Message)
+                My.Application.Log.WriteEntry("Unable to move failed schedule " & myFile & vbCrLf & myex.Message)
             End Try
         End If
 
@@ -302,7 +294,6 @@ Public Class frmSchedule
         Dim EndJobTime As Date
         Dim strFiles() As String
         Dim myFile As String
-        Dim myParent, strName As String
         Dim SaveLastRun As Date
         Dim RepeatOnEndJob As Boolean = False
         Dim namedSchedule As New ScheduledTasks
@@ -354,19 +345,17 @@ Public Class frmSchedule
 
                     If dtNextRun = SaveLastRun Then
                         'Job Isn't rescheduled so move file
-                        myParent = System.IO.Path.GetPathRoot(myFile)
-                        strName = myFile
                         'Move the file to the processed folder
                         Try
 
-                            System.IO.File.Move(strName, ProcessedFolder & "\" & System.IO.Path.GetFileNameWithoutExtension(strName) & "-" & Format(Now, "yyyy-MM-dd-h:m:s") & System.IO.Path.GetExtension(strName))
+                            System.IO.File.Move(myFile, ProcessedFolder & "\" & System.IO.Path.GetFileNameWithoutExtension(myFile) & "-" & Format(Now, "yyyy-MM-dd-h:m:s") & System.IO.Path.GetExtension(myFile))
                         Catch myex As Exception
-                            My.Application.Log.WriteEntry("Unable to move processed file " & strName & vbCrLf & myex.InnerException.ToString)
+                            My.Application.Log.WriteEntry("Unable to move processed file " & myFile & vbCrLf & myex.InnerException.ToString)
 
                         End Try
 
                         'Remove the processed line from the listbox
-                        lstJobs.Items.RemoveAt(GetListIndexFromName(strName))
+                        lstJobs.Items.RemoveAt(GetListIndexFromName(myFile))
 
                     Else
                         For Each row As ScheduledTasks.ScheduleRow In namedSchedule.Schedule.Rows
@@ -386,13 +375,11 @@ Public Class frmSchedule
                     End If
                 Else
                     'The job failed, move the schedule to failed folder
-                    myParent = System.IO.Path.GetPathRoot(myFile)
-                    strName = myFile
                     'Move the file to the failed folder
                     Try
-                        System.IO.File.Move(strName, My.Settings.FailedFolder & "\" & System.IO.Path.GetFileNameWithoutExtension(strName) & "-" & Format(Now, "yyyy-MM-dd-hms") & System.IO.Path.GetExtension(strName))
+                        System.IO.File.Move(myFile, My.Settings.FailedFolder & "\" & System.IO.Path.GetFileNameWithoutExtension(myFile) & "-" & Format(Now, "yyyy-MM-dd-hms") & System.IO.Path.GetExtension(myFile))
                     Catch myex As Exception
-                        My.Application.Log.WriteEntry("Unable to move failed schedule " & strName & vbCrLf & myex.InnerException.ToString)
+                        My.Application.Log.WriteEntry("Unable to move failed schedule " & myFile & vbCrLf & myex.InnerException.ToString)
                     End Try
                 End If
             End If
@@ -404,11 +391,9 @@ Public Class frmSchedule
     End Sub
 
     Private Function ProcessSteps(ByVal mySchedule As ScheduledTasks) As Boolean
-        Dim mysql As String
         Dim myaction As String
         Dim myexec As String
         Dim myswitches As String
-        Dim ReturnCode As Short = 1
 
         'Do each step
         For Each row As ScheduledTasks.TasksRow In mySchedule.Tasks.Rows
@@ -494,9 +479,7 @@ Public Class frmSchedule
         Dim IntervalHours As Short
         Dim IntervalMinutes As Short
         Dim IntervalSeconds As Short
-        Dim Interval As Microsoft.VisualBasic.DateInterval
         Dim IntervalFunctionName As String
-        Dim ReturnSeconds As Integer
 
 
         dtReturn = dtLastRun
