@@ -97,7 +97,7 @@ Public Class frmAmendSchedule
         Try
             ScheduledTasks.Schedule.ReadXml(OpenFileDialog1.FileName)
         Catch ex As Exception
-            MsgBox("Unable to read schedule file " & OpenFileDialog1.FileName.ToString & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Error reading schedule")
+            MsgBox("Unable to read schedule file " & OpenFileDialog1.FileName & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Error reading schedule")
         End Try
         ' Mono keeps the task grid on the cleared schedule's tasks when the new one takes the same
         ' position; this moves it on to the tasks that were read.

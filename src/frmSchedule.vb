@@ -99,7 +99,7 @@ Public Class frmSchedule
             Try
                 mySchedule.Schedule.ReadXml(myFile)
             Catch myex As Exception
-                My.Application.Log.WriteEntry("Unable to read XML file " & vbCrLf & myex.Message.ToString)
+                My.Application.Log.WriteEntry("Unable to read XML file " & vbCrLf & myex.Message)
                 Continue For
             End Try
 
@@ -152,7 +152,7 @@ Public Class frmSchedule
                 mySchedule.Schedule.ReadXml(strFile)
             Catch myex As Exception
                 Debug.Print(myex.Message)
-                My.Application.Log.WriteEntry("Unable to read schedule file " & strFile.ToString & vbCrLf & myex.Message.ToString)
+                My.Application.Log.WriteEntry("Unable to read schedule file " & strFile & vbCrLf & myex.Message)
                 tmrSchedule.Enabled = (myState = "Running")
                 Exit Sub
             End Try
@@ -186,7 +186,7 @@ Public Class frmSchedule
 
             Catch myex As Exception
                 Debug.Print(myex.Message)
-                My.Application.Log.WriteEntry("Unable to read schedule file " & myFile.ToString & vbCrLf & myex.Message.ToString)
+                My.Application.Log.WriteEntry("Unable to read schedule file " & myFile & vbCrLf & myex.Message)
                 Continue For
             End Try
 
@@ -222,7 +222,7 @@ Public Class frmSchedule
         For Each row As ScheduledTasks.ScheduleRow In mySchedule.Schedule.Rows
             EndJobTime = row.NextRun
             Try
-                RepeatOnEndJob = row.RepeatOnEndJob.ToString
+                RepeatOnEndJob = row.RepeatOnEndJob
             Catch myex As Exception
 
             End Try
@@ -309,14 +309,14 @@ Public Class frmSchedule
                 namedSchedule.Schedule.ReadXml(myFile)
             Catch myex As Exception
                 Debug.Print(myex.Message)
-                My.Application.Log.WriteEntry("Unable to read schedule file " & myFile.ToString & vbCrLf & myex.Message.ToString)
+                My.Application.Log.WriteEntry("Unable to read schedule file " & myFile & vbCrLf & myex.Message)
                 Exit Sub
             End Try
 
             'Get next run time
             For Each row As ScheduledTasks.ScheduleRow In namedSchedule.Schedule.Rows
                 EndJobTime = row.NextRun
-                RepeatOnEndJob = row.RepeatOnEndJob.ToString
+                RepeatOnEndJob = row.RepeatOnEndJob
             Next
             'If Job is due to run then
             If EndJobTime <= Now Then
@@ -489,14 +489,14 @@ Public Class frmSchedule
         For Each row As ScheduledTasks.ScheduleRow In mySchedule.Schedule.Rows
 
             'Allocate variables to interval code letters
-            IntervalYears = CType(row.IntervalYears.ToString, Short)
-            IntervalMonths = CType(row.IntervalMonths.ToString, Short)
-            IntervalWeeks = CType(row.IntervalWeeks.ToString, Short)
-            IntervalDays = CType(row.IntervalDays.ToString, Short)
-            IntervalHours = CType(row.IntervalHours.ToString, Short)
-            IntervalMinutes = CType(row.IntervalMinutes.ToString, Short)
-            IntervalSeconds = CType(row.IntervalSeconds.ToString, Short)
-            IntervalFunctionName = row.IntervalFunction.ToString
+            IntervalYears = row.IntervalYears
+            IntervalMonths = row.IntervalMonths
+            IntervalWeeks = row.IntervalWeeks
+            IntervalDays = row.IntervalDays
+            IntervalHours = row.IntervalHours
+            IntervalMinutes = row.IntervalMinutes
+            IntervalSeconds = row.IntervalSeconds
+            IntervalFunctionName = row.IntervalFunction
 
             dtReturn = DateAdd(Microsoft.VisualBasic.DateInterval.Year, IntervalYears, dtReturn)
             dtReturn = DateAdd(Microsoft.VisualBasic.DateInterval.Month, IntervalMonths, dtReturn)
