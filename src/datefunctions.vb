@@ -32,7 +32,7 @@ Module datefunctions
         For intLp = 1 To 7
             ' Weekday counts Sunday as 1 and Saturday as 7, so only weekends are skipped, never
             ' holidays, and at most two steps back are taken.
-            If Weekday(dtLast) > 1 And Weekday(dtLast) < 7 Then
+            If Weekday(dtLast) > vbSunday And Weekday(dtLast) < vbSaturday Then
                 Exit For
             End If
             dtLast = System.DateTime.FromOADate(dtLast.ToOADate - 1)
@@ -52,7 +52,7 @@ Module datefunctions
         For intLp = 1 To 7
             ' Weekday 6 is Friday, and seven tries always reach one within the same month; a
             ' Thursday last day steps back six days.
-            If Weekday(dtLast) = 6 Then
+            If Weekday(dtLast) = vbFriday Then
                 Exit For
             End If
             dtLast = System.DateTime.FromOADate(dtLast.ToOADate - 1)

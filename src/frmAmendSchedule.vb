@@ -48,7 +48,7 @@ Public Class frmAmendSchedule
     Private Sub TasksDataGridView_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles TasksDataGridView.CellContentClick
 
         'do something if it's the executable column we've clicked on
-        If TasksDataGridView.CurrentCell.ColumnIndex.ToString = 2 Then
+        If TasksDataGridView.CurrentCell.ColumnIndex = ChooseExecutable.Index Then
             With OpenFileDialogEXEC
                 ' An empty or unknown action type keeps the folder and filter from the previous
                 ' browse.
